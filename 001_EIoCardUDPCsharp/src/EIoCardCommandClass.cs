@@ -10,7 +10,7 @@ using System.Windows.Forms;
 
 namespace EIoCardUDP_Csharp
 {
-    class EIoCardCommandClass
+    public class EIoCardCommandClass
     {
         /// <summary>
         /// The constructors and every Command_ method write into this same array.

@@ -8,7 +8,7 @@ using System;
 
 namespace LcdPicture
 {
-	internal class EIoCardCommandClass
+	public class EIoCardCommandClass
 	{
 		public byte[] SendByte = new byte[12];
 

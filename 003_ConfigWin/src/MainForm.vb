@@ -35,6 +35,37 @@ Public Class MainForm
         Next
     End Function
 
+    Public Function HexArrToStr(ByVal arr As Byte()) As String
+        Return HexToString(arr)
+    End Function
+
+    ''' <summary>
+    ''' Only the first nlen bytes, since an Ex frame's 300-byte buffer holds its length in byte 0.
+    ''' </summary>
+    Public Function HexArrToStr(ByVal arr As Byte(), ByVal nlen As UInt16) As String
+        Dim nPart(nlen - 1) As Byte
+        Array.Copy(arr, 0, nPart, 0, nlen)
+        Return HexToString(nPart)
+    End Function
+
+    ''' <summary>
+    ''' Six bytes as hex pairs joined by "-", for example "00-1A-2B-3C-4D-5E".
+    ''' </summary>
+    Public Function MacToStr(ByVal arr As Byte()) As String
+        Dim nPairs(arr.Length - 1) As String
+        For i As Integer = 0 To arr.Length - 1
+            nPairs(i) = HexToString(New Byte() {arr(i)})
+        Next
+        Return String.Join("-", nPairs)
+    End Function
+
+    ''' <summary>
+    ''' Four bytes in dotted form inside braces, so that addresses set side by side stay apart.
+    ''' </summary>
+    Public Function IpToStr(ByVal arr As Byte()) As String
+        Return "{" & New IPAddress(arr).ToString() & "}"
+    End Function
+
     ''' <summary>
     ''' Replaces the log text rather than appending, so only the latest sent frame shows, with the
     ''' replies that arrive after it.
