@@ -116,7 +116,7 @@ Public Class MainForm
     ''' </summary>
     Private Sub BtStartEndPoint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtStartEndPoint.Click
         Dim nlep As New IPEndPoint(IPAddress.Parse(TbScrIp.Text), 0)
-        nBroadcastPoint = New IPEndPoint(IPAddress.Broadcast, Integer.Parse(10086))
+        nBroadcastPoint = New IPEndPoint(IPAddress.Parse(System.Configuration.ConfigurationManager.AppSettings("ScanAddress")), Integer.Parse(10086))
         Try
             nUdpClient = New UdpClient(nlep)
         Catch ex As Exception
