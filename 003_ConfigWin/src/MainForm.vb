@@ -29,7 +29,7 @@ Public Class MainForm
     ''' </summary>
     Public Function HexToString(ByVal arr As Byte()) As String
         HexToString = ""
-        For i As Byte = 0 To arr.Length - 1
+        For i As Integer = 0 To arr.Length - 1
             HexToString = HexToString & Microsoft.VisualBasic.Right("0" & Hex(arr(i)), 2)
 
         Next
@@ -147,7 +147,7 @@ Public Class MainForm
     ''' </summary>
     Private Sub TbPort_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TbPort1.TextChanged, TbPort2.TextChanged, TbPort3.TextChanged
         Dim nEndp As TextBox = sender
-        Dim nPort As Integer = Val(nEndp.Text)
+        Dim nPort As Double = Val(nEndp.Text)
         If nPort < 0 Then
             nEndp.Text = "5000"
         End If

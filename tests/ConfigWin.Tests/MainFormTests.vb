@@ -186,8 +186,23 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub EveryReceivedDatagramIsLoggedInHexWhateverItsLength()
+        StartEndPoint("127.0.0.1")
+        Find("BtScan").PerformClick()
+        Take()
+        Answer(New Byte() {})
+        Dim nLong(299) As Byte
+        nLong(299) = &HAB
+        Answer(nLong)
+        WaitFor(Function() CStr(Find("TbMsg").Text).EndsWith("的UDP数据包:  " & New String("0"c, 598) & "AB"))
+        Assert.Contains("的UDP数据包:  " & vbCrLf, CStr(Find("TbMsg").Text))
+    End Sub
+
+    <Fact>
     Public Sub APortPast65535GoesBackTo5000()
         Find("TbPort1").Text = "70000"
         Assert.Equal("5000", CStr(Find("TbPort1").Text))
+        Find("TbPort2").Text = "99999999999"
+        Assert.Equal("5000", CStr(Find("TbPort2").Text))
     End Sub
 End Class
