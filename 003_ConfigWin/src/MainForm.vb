@@ -116,7 +116,7 @@ Public Class MainForm
     ''' </summary>
     Private Sub BtStartEndPoint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtStartEndPoint.Click
         Dim nlep As New IPEndPoint(IPAddress.Parse(TbScrIp.Text), 0)
-        nBroadcastPoint = New IPEndPoint(IPAddress.Parse(System.Configuration.ConfigurationManager.AppSettings("ScanAddress")), Integer.Parse(10086))
+        nBroadcastPoint = New IPEndPoint(IPAddress.Parse(System.Configuration.ConfigurationManager.AppSettings("ScanAddress")), 10086)
         Try
             nUdpClient = New UdpClient(nlep)
         Catch ex As Exception
@@ -267,10 +267,10 @@ Public Class MainForm
             Dim nIpIndex As Int16 = nIpString.IndexOf("}")
             nIpString = nIpString.Substring(1, nIpIndex - 1)
 
-            nRemoteEndPoint = New IPEndPoint(IPAddress.Parse(nIpString), Integer.Parse(10086))
+            nRemoteEndPoint = New IPEndPoint(IPAddress.Parse(nIpString), 10086)
 
             Dim nComand As New EIoCardExCommandClass
-            nComand.Command_SetNetParm(nNetParm, CType(nNetParm.Length, Byte))
+            nComand.Command_SetNetParm(nNetParm, nNetParm.Length)
             nUdpClient.Send(nComand.SendByte, nComand.SendByte(0), nRemoteEndPoint)
 
             SendTextMsg(nComand.SendByte, nComand.SendByte(0), nRemoteEndPoint)
@@ -285,7 +285,7 @@ Public Class MainForm
             Dim nIpIndex As Int16 = nIpString.IndexOf("}")
             nIpString = nIpString.Substring(1, nIpIndex - 1)
 
-            nRemoteEndPoint = New IPEndPoint(IPAddress.Parse(nIpString), Integer.Parse(10086))
+            nRemoteEndPoint = New IPEndPoint(IPAddress.Parse(nIpString), 10086)
 
             Dim nComand As New EIoCardExCommandClass
             nComand.Command_ResetSystem()
@@ -351,11 +351,11 @@ Public Class MainForm
             Dim nIpIndex As Int16 = nIpString.IndexOf("}")
             nIpString = nIpString.Substring(1, nIpIndex - 1)
 
-            nRemoteEndPoint = New IPEndPoint(IPAddress.Parse(nIpString), Integer.Parse(10086))
+            nRemoteEndPoint = New IPEndPoint(IPAddress.Parse(nIpString), 10086)
 
             Dim nComand As New EIoCardExCommandClass
 
-            nComand.Command_WriteConfigInput(XConfig, CType(XConfig.Length, Byte))
+            nComand.Command_WriteConfigInput(XConfig, XConfig.Length)
             nUdpClient.Send(nComand.SendByte, nComand.SendByte(0), nRemoteEndPoint)
 
             SendTextMsg(nComand.SendByte, nComand.SendByte(0), nRemoteEndPoint)
@@ -370,7 +370,7 @@ Public Class MainForm
             Dim nIpIndex As Int16 = nIpString.IndexOf("}")
             nIpString = nIpString.Substring(1, nIpIndex - 1)
 
-            nRemoteEndPoint = New IPEndPoint(IPAddress.Parse(nIpString), Integer.Parse(10086))
+            nRemoteEndPoint = New IPEndPoint(IPAddress.Parse(nIpString), 10086)
 
             Dim nComand As New EIoCardExCommandClass
             ' The card's reply is handled in AddMsg under &HF5. There it overwrites the combo
@@ -392,10 +392,8 @@ Public Class MainForm
             Try
                 Dim nReceiveByte As Byte() = nUdpClient.Receive(nep)
                 Dim nIpdata As New IpData(nep, nReceiveByte)
-                ' Invoking the delegate here still runs AddMsg on this thread; AddMsg itself then
-                ' marshals to the UI thread.
-                Dim nDele As New deleAddMsg(AddressOf AddMsg)
-                nDele.Invoke(nIpdata)
+                ' AddMsg runs on this thread and marshals itself to the UI thread.
+                AddMsg(nIpdata)
             Catch ex As Exception
 
             End Try
@@ -442,7 +440,7 @@ Public Class MainForm
                 ' drops that datagram.
                 Dim nMaxLen As Byte = CByte(nIpdata.nData.Length)
                 If nMaxLen = nIpdata.nData(0) And nIpdata.nData(1) = &H5A Then
-                    If nIpdata.nData(nMaxLen - 1) = GetCheckSum(nIpdata.nData, CType(nMaxLen - 2, UInt16)) Then
+                    If nIpdata.nData(nMaxLen - 1) = GetCheckSum(nIpdata.nData, nMaxLen - 2) Then
                         ' Layout of this reply: IP in bytes 3-6, mask in 7-10, gateway in 11-14
                         ' and MAC in 16-21. The two bytes just before the checksum are shown as
                         ' the In and Out digits.
@@ -478,8 +476,8 @@ Public Class MainForm
 
                             ' These indexes go straight into the combo boxes. A value beyond the
                             ' item count throws, and the Catch then skips the rest of the update.
-                            CbXYSel.SelectedIndex = CInt(nTempIoConfig(0))
-                            CbXAct.SelectedIndex = CInt(nTempIoConfig(1))
+                            CbXYSel.SelectedIndex = nTempIoConfig(0)
+                            CbXAct.SelectedIndex = nTempIoConfig(1)
 
                             Dim nPortConfig As UInt16
 
@@ -493,7 +491,7 @@ Public Class MainForm
                                 ' give 10000.
                                 nPortConfig = nTempIoConfig(7)
                                 nPortConfig <<= 8
-                                nPortConfig += CType(nTempIoConfig(8), UInt16)
+                                nPortConfig += nTempIoConfig(8)
 
                                 TbPort1.Text = nPortConfig.ToString()
 
@@ -513,7 +511,7 @@ Public Class MainForm
 
                                 nPortConfig = nTempIoConfig(14)
                                 nPortConfig <<= 8
-                                nPortConfig += CType(nTempIoConfig(15), UInt16)
+                                nPortConfig += nTempIoConfig(15)
 
                                 TbPort2.Text = nPortConfig.ToString()
                             Else
@@ -529,7 +527,7 @@ Public Class MainForm
 
                                 nPortConfig = nTempIoConfig(21)
                                 nPortConfig <<= 8
-                                nPortConfig += CType(nTempIoConfig(22), UInt16)
+                                nPortConfig += nTempIoConfig(22)
 
                                 TbPort3.Text = nPortConfig.ToString()
                             Else
