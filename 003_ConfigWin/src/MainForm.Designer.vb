@@ -54,7 +54,7 @@ Partial Class MainForm
         Me.ConIp3 = New ConIp()
         Me.ConIp2 = New ConIp()
         Me.ConIp1 = New ConIp()
-        Me.TbGatawayAddress = New ConIp()
+        Me.TbGatewayAddress = New ConIp()
         Me.TbIPAddress = New ConIp()
         Me.TbMaskAddress = New ConIp()
         Me.GbSetIP.SuspendLayout()
@@ -116,7 +116,7 @@ Partial Class MainForm
         '
         Me.GbSetIP.Controls.Add(Me.Label4)
         Me.GbSetIP.Controls.Add(Me.BtSetIp)
-        Me.GbSetIP.Controls.Add(Me.TbGatawayAddress)
+        Me.GbSetIP.Controls.Add(Me.TbGatewayAddress)
         Me.GbSetIP.Controls.Add(Me.Label2)
         Me.GbSetIP.Controls.Add(Me.TbIPAddress)
         Me.GbSetIP.Controls.Add(Me.Label3)
@@ -404,13 +404,13 @@ Partial Class MainForm
         Me.ConIp1.Size = New System.Drawing.Size(134, 23)
         Me.ConIp1.TabIndex = 1
         '
-        'TbGatawayAddress
+        'TbGatewayAddress
         '
-        Me.TbGatawayAddress.IPString = "192.168.0.1"
-        Me.TbGatawayAddress.Location = New System.Drawing.Point(66, 78)
-        Me.TbGatawayAddress.Name = "TbGatawayAddress"
-        Me.TbGatawayAddress.Size = New System.Drawing.Size(134, 23)
-        Me.TbGatawayAddress.TabIndex = 6
+        Me.TbGatewayAddress.IPString = "192.168.0.1"
+        Me.TbGatewayAddress.Location = New System.Drawing.Point(66, 78)
+        Me.TbGatewayAddress.Name = "TbGatewayAddress"
+        Me.TbGatewayAddress.Size = New System.Drawing.Size(134, 23)
+        Me.TbGatewayAddress.TabIndex = 6
         '
         'TbIPAddress
         '
@@ -467,7 +467,7 @@ Partial Class MainForm
     Friend WithEvents BtScan As System.Windows.Forms.Button
     Friend WithEvents GbSetIP As System.Windows.Forms.GroupBox
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents TbGatawayAddress As ConIp
+    Friend WithEvents TbGatewayAddress As ConIp
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents TbIPAddress As ConIp
     Friend WithEvents Label3 As System.Windows.Forms.Label

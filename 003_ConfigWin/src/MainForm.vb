@@ -198,27 +198,27 @@ Public Class MainForm
         LBip.Items.Clear()
         LBip_SelectedIndexChanged(Nothing, Nothing)
 
-        Dim nComand As New EIoCardCommandClass
-        nComand.Command_GetMACAddress()
+        Dim nCommand As New EIoCardCommandClass
+        nCommand.Command_GetMACAddress()
         ' This frame is always sent as 12 bytes, unlike the EIoCardExCommandClass frames, whose
         ' length is read from their byte 0.
-        nUdpClient.Send(nComand.SendByte, 12, nBroadcastPoint)
+        nUdpClient.Send(nCommand.SendByte, 12, nBroadcastPoint)
 
 
-        SendTextMsg(nComand.SendByte, nBroadcastPoint)
+        SendTextMsg(nCommand.SendByte, nBroadcastPoint)
     End Sub
 
     Private Sub BtScanIp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtScanIp.Click
         LBip.Items.Clear()
         LBip_SelectedIndexChanged(Nothing, Nothing)
 
-        Dim nComand As New EIoCardExCommandClass
-        nComand.Command_GetNetParm()
+        Dim nCommand As New EIoCardExCommandClass
+        nCommand.Command_GetNetParm()
         ' EIoCardExCommandClass frames carry their total length in byte 0, which is used here as
         ' the send count.
-        nUdpClient.Send(nComand.SendByte, nComand.SendByte(0), nBroadcastPoint)
+        nUdpClient.Send(nCommand.SendByte, nCommand.SendByte(0), nBroadcastPoint)
 
-        SendTextMsg(nComand.SendByte, nComand.SendByte(0), nBroadcastPoint)
+        SendTextMsg(nCommand.SendByte, nCommand.SendByte(0), nBroadcastPoint)
     End Sub
 
     ''' <summary>
@@ -254,11 +254,11 @@ Public Class MainForm
         ' copied bytes.
         TbIPAddress.GetIp()
         TbMaskAddress.GetIp()
-        TbGatawayAddress.GetIp()
+        TbGatewayAddress.GetIp()
 
         Array.Copy(TbIPAddress.nIpArr, 0, nNetParm, 0, 4)
         Array.Copy(TbMaskAddress.nIpArr, 0, nNetParm, 4, 4)
-        Array.Copy(TbGatawayAddress.nIpArr, 0, nNetParm, 8, 4)
+        Array.Copy(TbGatewayAddress.nIpArr, 0, nNetParm, 8, 4)
 
 
         If LBip.SelectedIndex >= 0 Then
@@ -269,11 +269,11 @@ Public Class MainForm
 
             nRemoteEndPoint = New IPEndPoint(IPAddress.Parse(nIpString), 10086)
 
-            Dim nComand As New EIoCardExCommandClass
-            nComand.Command_SetNetParm(nNetParm, nNetParm.Length)
-            nUdpClient.Send(nComand.SendByte, nComand.SendByte(0), nRemoteEndPoint)
+            Dim nCommand As New EIoCardExCommandClass
+            nCommand.Command_SetNetParm(nNetParm, nNetParm.Length)
+            nUdpClient.Send(nCommand.SendByte, nCommand.SendByte(0), nRemoteEndPoint)
 
-            SendTextMsg(nComand.SendByte, nComand.SendByte(0), nRemoteEndPoint)
+            SendTextMsg(nCommand.SendByte, nCommand.SendByte(0), nRemoteEndPoint)
         End If
     End Sub
 
@@ -287,11 +287,11 @@ Public Class MainForm
 
             nRemoteEndPoint = New IPEndPoint(IPAddress.Parse(nIpString), 10086)
 
-            Dim nComand As New EIoCardExCommandClass
-            nComand.Command_ResetSystem()
-            nUdpClient.Send(nComand.SendByte, nComand.SendByte(0), nRemoteEndPoint)
+            Dim nCommand As New EIoCardExCommandClass
+            nCommand.Command_ResetSystem()
+            nUdpClient.Send(nCommand.SendByte, nCommand.SendByte(0), nRemoteEndPoint)
 
-            SendTextMsg(nComand.SendByte, nComand.SendByte(0), nRemoteEndPoint)
+            SendTextMsg(nCommand.SendByte, nCommand.SendByte(0), nRemoteEndPoint)
         End If
     End Sub
 
@@ -353,12 +353,12 @@ Public Class MainForm
 
             nRemoteEndPoint = New IPEndPoint(IPAddress.Parse(nIpString), 10086)
 
-            Dim nComand As New EIoCardExCommandClass
+            Dim nCommand As New EIoCardExCommandClass
 
-            nComand.Command_WriteConfigInput(XConfig, XConfig.Length)
-            nUdpClient.Send(nComand.SendByte, nComand.SendByte(0), nRemoteEndPoint)
+            nCommand.Command_WriteConfigInput(XConfig, XConfig.Length)
+            nUdpClient.Send(nCommand.SendByte, nCommand.SendByte(0), nRemoteEndPoint)
 
-            SendTextMsg(nComand.SendByte, nComand.SendByte(0), nRemoteEndPoint)
+            SendTextMsg(nCommand.SendByte, nCommand.SendByte(0), nRemoteEndPoint)
         End If
 
     End Sub
@@ -372,13 +372,13 @@ Public Class MainForm
 
             nRemoteEndPoint = New IPEndPoint(IPAddress.Parse(nIpString), 10086)
 
-            Dim nComand As New EIoCardExCommandClass
+            Dim nCommand As New EIoCardExCommandClass
             ' The card's reply is handled in AddMsg under &HF5. There it overwrites the combo
             ' boxes, checkboxes, IP boxes and ports.
-            nComand.Command_ReadConfigInput()
-            nUdpClient.Send(nComand.SendByte, nComand.SendByte(0), nRemoteEndPoint)
+            nCommand.Command_ReadConfigInput()
+            nUdpClient.Send(nCommand.SendByte, nCommand.SendByte(0), nRemoteEndPoint)
 
-            SendTextMsg(nComand.SendByte, nComand.SendByte(0), nRemoteEndPoint)
+            SendTextMsg(nCommand.SendByte, nCommand.SendByte(0), nRemoteEndPoint)
         End If
     End Sub
 

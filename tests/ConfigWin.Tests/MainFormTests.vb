@@ -141,7 +141,7 @@ Public Class MainFormTests
         ListCard()
         Find("TbIPAddress").IPString = "10.1.2.3"
         Find("TbMaskAddress").IPString = "255.255.0.0"
-        Find("TbGatawayAddress").IPString = "10.1.2.254"
+        Find("TbGatewayAddress").IPString = "10.1.2.254"
         Find("BtSetIp").PerformClick()
         Assert.Equal(New Byte() {10, 1, 2, 3, 255, 255, 0, 0, 10, 1, 2, 254, 0}, TakeEx(&HF1))
     End Sub
