@@ -5,7 +5,6 @@
  * bytes keep their earlier values.
  */
 using System;
-using System.Windows.Forms;
 
 
 namespace EIoCardUDP_Csharp
